@@ -245,7 +245,7 @@ Public Module Module1
             Select Case axisAutoRange
                 Case False
                     xAxisStart = My.Settings.numXaxisStart
-                    yAxisStart = My.Settings.numXaxisStart
+                    yAxisStart = My.Settings.numYaxisStart
                     xAxisEnd = My.Settings.numXaxisEnd
                     yAxisEnd = My.Settings.numYaxisEnd
                     formMain.Chart1.ChartAreas(0).AxisX.Maximum = CDbl(xAxisEnd)
