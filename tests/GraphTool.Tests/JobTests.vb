@@ -103,7 +103,7 @@ Public Class JobTests
                 main.ShowRawDataToolStripMenuItem.PerformClick()
                 Dim raw = My.Forms.frmNumericChart
                 Assert.True(raw.Visible)
-                Assert.Equal({"100 1.5", "1000 -2"}, raw.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
+                Assert.Equal({"100 1.5", "1000 -2"}, Grid())
 
                 Answering(Sub() main.OpenToolStripMenuItem.PerformClick(), Sub(dialog, form) form.DialogResult = DialogResult.Cancel)
                 Assert.Equal({"No file loaded"}, Answering(Sub() main.ShowRawDataToolStripMenuItem.PerformClick()))

@@ -10,10 +10,6 @@ Public Class RuleTests
         MyData.readFile()
     End Sub
 
-    Private Shared Function Grid() As String()
-        Return My.Forms.frmNumericChart.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value & " " & r.Cells(1).Value)).ToArray()
-    End Function
-
     Private Shared Function ChartPoints() As String()
         Return My.Forms.formMain.Chart1.Series(0).Points.Select(Function(p) p.XValue & " " & p.YValues(0)).ToArray()
     End Function

@@ -85,6 +85,11 @@ Friend Module Ui
         Return My.Forms.formMain
     End Function
 
+    ''' <summary>The rows of the raw data window, as "frequency value".</summary>
+    Function Grid() As String()
+        Return My.Forms.frmNumericChart.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value & " " & r.Cells(1).Value)).ToArray()
+    End Function
+
     ''' <summary>Writes a measurement file and loads it through File > Open; returns the messages shown.</summary>
     Function LoadThroughMenu(ParamArray lines As String()) As List(Of String)
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "response.csv")
