@@ -105,6 +105,7 @@ Public Class formMain
         ' must be set before every call.
         drawChart = True
         drawGrid = False
+        dataErrorFlag = False ' showChartData's read may have set it; report only this file's errors
         MyData.readFile()
         MyData.graphSetup()
 

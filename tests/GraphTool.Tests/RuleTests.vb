@@ -44,6 +44,18 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub CreateChart_ReportsOnlyItsOwnFilesErrors_NotThoseOfShowRawData()
+        Run(Sub()
+                My.Settings.inputDataFormat = "rms"
+                StartMain()
+                Assert.Contains("errors present", LoadThroughMenu("20,0.5", "1000,0").Single())
+                My.Forms.formMain.ShowRawDataToolStripMenuItem.PerformClick()
+                My.Settings.inputDataFormat = "dB"
+                Assert.Empty(LoadThroughMenu("20,1.5", "1000,2.0"))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GraphSetup_XAxisIsLogarithmicUnlessLinearIsTicked()
         Run(Sub()
                 Dim axis = StartMain().Chart1.ChartAreas(0).AxisX
