@@ -120,14 +120,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub PrintChart_PrintsOnePageWithoutError()
+    Public Sub PrintChart_PrintsOnePageWithTheChartInsideTheMargins()
         Run(Sub()
                 Dim main = StartMain()
                 LoadThroughMenu("100,1.5", "1000,-2")
                 Dim preview As New Printing.PreviewPrintController()
                 main.PrintDocument1.PrintController = preview
                 Assert.Empty(Answering(Sub() main.PrintChartToolStripMenuItem.PerformClick()))
-                Assert.Single(preview.GetPreviewPageInfo())
+                ' The page image has one pixel for each hundredth of an inch, as the margins.
+                Dim page = CType(preview.GetPreviewPageInfo().Single().Image, Bitmap)
+                Dim m = main.PrintDocument1.DefaultPageSettings.Margins
+                Dim inside As New Rectangle(m.Left, m.Top, page.Width - m.Left - m.Right, page.Height - m.Top - m.Bottom)
+                Dim line = main.Chart1.Series(0).Color
+                Dim drawn = (From x In Enumerable.Range(0, page.Width) From y In Enumerable.Range(0, page.Height)
+                             Let c = page.GetPixel(x, y)
+                             Where Math.Abs(CInt(c.R) - line.R) + Math.Abs(CInt(c.G) - line.G) + Math.Abs(CInt(c.B) - line.B) < 160
+                             Select New Point(x, y)).ToList()
+                Assert.NotEmpty(drawn)
+                Assert.All(drawn, Sub(p) Assert.True(inside.Contains(p)))
             End Sub)
     End Sub
 
