@@ -88,6 +88,11 @@ Public Module Module1
                         ' Each data line needs at least two comma-separated fields; fields after
                         ' the second are ignored.
                         sData = line.Split(","c)
+                        ' A line without two numeric fields, such as a header, is flagged and skipped.
+                        If sData.Length < 2 OrElse Not IsNumeric(sData(0)) OrElse Not IsNumeric(sData(1)) Then
+                            dataErrorFlag = True
+                            Continue For
+                        End If
                         ' These lists grow on every call; nothing in this routine clears them.
                         arrName.Add(sData(0).Trim)
                         arrValue.Add(sData(1).Trim)

@@ -17,8 +17,9 @@ Public Class RuleTests
     <Fact>
     Public Sub ReadFile_SkipsCommentsReadsTwoRoundedFields_IntoGridOrChart()
         Run(Sub()
-                Read("dB", True, "# comment", "*star", "", "1000.125,1.23456,extra", "20,-3")
+                Read("dB", True, "# comment", "*star", "", "freq,level", "Response", "1000.125,1.23456,extra", "20,-3")
                 Assert.Equal({"1000.12 1.235", "20 -3"}, Grid())
+                Assert.True(dataErrorFlag)
                 Assert.Empty(ChartPoints())
                 Read("dB", False, "1000.135,0.5")
                 Assert.Equal({"1000.14 0.5"}, ChartPoints())
