@@ -321,12 +321,12 @@ Public Module Module1
 
 
             ' These checks read the fields filled by getSettings, not My.Settings, so getSettings
-            ' must run first. The placeholders apply even when default names are in use.
-            If String.IsNullOrEmpty(user_xAxisName) Then
+            ' must run first. The placeholders apply only when user names are in use.
+            If Module1.usedefaultAxisNames = False AndAlso String.IsNullOrEmpty(user_xAxisName) Then
                 xAxisName = "User xAxis name not set"
             End If
 
-            If String.IsNullOrEmpty(user_yAxisName) Then
+            If Module1.usedefaultAxisNames = False AndAlso String.IsNullOrEmpty(user_yAxisName) Then
                 yAxisName = "User yAxis name not set"
             End If
 

@@ -102,7 +102,8 @@ Public Class RuleTests
                 Assert.Equal("Axis_User_X|Axis_User_Y|Rotated270", names(False, "rms", False))
                 My.Settings.user_xAxisName = ""
                 My.Settings.user_yAxisName = ""
-                Assert.Equal("User xAxis name not set|User yAxis name not set|Rotated270", names(True, "dB", False))
+                Assert.Equal("Frequency (Hz)|Volts|Rotated270", names(True, "dB", False))
+                Assert.Equal("User xAxis name not set|User yAxis name not set|Rotated270", names(False, "dB", False))
             End Sub)
     End Sub
 
