@@ -120,9 +120,10 @@ Public Class frmAppConfig
         If (FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             txtWrkFolder.Text = (FolderBrowserDialog1.SelectedPath & "\")
             workingDirectory = (FolderBrowserDialog1.SelectedPath & "\")
+            ' Unticking first: its handler writes MyDocuments, which the chosen folder then replaces.
+            chkboxUseMyDocuments.Checked = False
             My.Settings.WorkingDirectory = workingDirectory
 
-            chkboxUseMyDocuments.Checked = False
             My.Settings.Save()
             My.Settings.Reload()
         End If

@@ -171,7 +171,7 @@ Public Class RuleTests
                               CType(dialog, FolderBrowserDialog).SelectedPath = "/tmp"
                               form.DialogResult = DialogResult.OK
                           End Sub)
-                Assert.Equal("/tmp\", config.txtWrkFolder.Text)
+                Assert.Equal({"/tmp\", "/tmp\"}, {config.txtWrkFolder.Text, My.Settings.WorkingDirectory})
                 Assert.False(config.chkboxUseMyDocuments.Checked)
                 config.Button2.PerformClick()
                 Assert.Equal({"/tmp\", "False"}, {My.Settings.WorkingDirectory, CStr(My.Settings.chkboxUseMyDocuments)})
