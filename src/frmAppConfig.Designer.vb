@@ -276,7 +276,7 @@ Partial Class frmAppConfig
         Me.numYaxisEnd.Name = "numYaxisEnd"
         Me.numYaxisEnd.Size = New System.Drawing.Size(91, 21)
         Me.numYaxisEnd.TabIndex = 43
-        Me.numYaxisEnd.Value = New Decimal(New Integer() {6, 0, 0, -2147483648})
+        Me.numYaxisEnd.Value = New Decimal(New Integer() {6, 0, 0, 0})
         '
         'numYaxisStart
         '
@@ -287,7 +287,7 @@ Partial Class frmAppConfig
         Me.numYaxisStart.Name = "numYaxisStart"
         Me.numYaxisStart.Size = New System.Drawing.Size(89, 21)
         Me.numYaxisStart.TabIndex = 42
-        Me.numYaxisStart.Value = New Decimal(New Integer() {6, 0, 0, 0})
+        Me.numYaxisStart.Value = New Decimal(New Integer() {6, 0, 0, -2147483648})
         '
         'numXaxisEnd
         '

@@ -18,7 +18,7 @@ Public Class frmAppConfig
         firstRun = My.Settings.firstRun
 
         ' This branch never assigns the four numeric boxes, so their designer values (20, 1000000,
-        ' 6 and -6) must match the defaults written below.
+        ' -6 and 6) must match the defaults written below.
         If firstRun = True Then
 
             My.Settings.WorkingDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -45,8 +45,8 @@ Public Class frmAppConfig
             My.Settings.user_yAxisName = "Axis_User_Y"
             My.Settings.numXaxisStart = CDec("20")
             My.Settings.numXaxisEnd = CDec("1000000")
-            My.Settings.numYaxisStart = CDec("6")
-            My.Settings.numYaxisEnd = CDec("-6")
+            My.Settings.numYaxisStart = CDec("-6")
+            My.Settings.numYaxisEnd = CDec("6")
 
             xAxisNameTxt.Text = My.Settings.user_xAxisName
             yAxisNameTxt.Text = My.Settings.user_yAxisName

@@ -154,7 +154,7 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("6")>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("-6")>
         Public Property numYaxisStart() As Decimal
             Get
                 Return CType(Me("numYaxisStart"), Decimal)
@@ -164,7 +164,7 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("-6")>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("6")>
         Public Property numYaxisEnd() As Decimal
             Get
                 Return CType(Me("numYaxisEnd"), Decimal)

@@ -30,7 +30,7 @@ Public Class JobTests
                 Assert.False(My.Forms.formMain.OpenToolStripMenuItem.Enabled)
                 Assert.True(config.Visible)
                 Assert.Equal({"Light", "dB", "Axis_User_X", myDocsDir}, {My.Settings.colorScheme, My.Settings.inputDataFormat, My.Settings.user_xAxisName, My.Settings.WorkingDirectory})
-                Assert.Equal(-6D, My.Settings.numYaxisEnd)
+                Assert.Equal(6D, My.Settings.numYaxisEnd)
                 Assert.True(My.Settings.chkboxAutoAxisRange)
 
                 config.Button2.PerformClick()
