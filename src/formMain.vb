@@ -11,7 +11,7 @@ Public Class formMain
     <System.ComponentModel.Bindable(True)>
     Public Property Interval As Double
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub formMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.graphtool
         Me.Chart1.Legends(0).Enabled = False ' turn off the legends by default
 
@@ -264,7 +264,7 @@ Public Class formMain
         End Using
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles copyToClipboardToolStripMenuItem.Click
+    Private Sub copyToClipboardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles copyToClipboardToolStripMenuItem.Click
         ' Put the chart in the clipboard as a bitmap
         Dim ms As New System.IO.MemoryStream
         Chart1.SaveImage(ms, ImageFormat.Png)

@@ -22,7 +22,7 @@ Partial Class frmAppConfig
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
         Me.txtWrkFolder = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.colorScheme = New System.Windows.Forms.ComboBox()
@@ -42,7 +42,7 @@ Partial Class frmAppConfig
         Me.yAxisNameTxt = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btnSave = New System.Windows.Forms.Button()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.numYaxisEnd = New System.Windows.Forms.NumericUpDown()
         Me.numYaxisStart = New System.Windows.Forms.NumericUpDown()
@@ -68,14 +68,14 @@ Partial Class frmAppConfig
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Button1
+        'btnCancel
         '
-        Me.Button1.Location = New System.Drawing.Point(316, 20)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(87, 27)
-        Me.Button1.TabIndex = 2
-        Me.Button1.Text = "Cancel"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnCancel.Location = New System.Drawing.Point(316, 20)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(87, 27)
+        Me.btnCancel.TabIndex = 2
+        Me.btnCancel.Text = "Cancel"
+        Me.btnCancel.UseVisualStyleBackColor = True
         '
         'txtWrkFolder
         '
@@ -227,14 +227,14 @@ Partial Class frmAppConfig
         Me.Label6.TabIndex = 27
         Me.Label6.Text = "yAxis Name"
         '
-        'Button2
+        'btnSave
         '
-        Me.Button2.Location = New System.Drawing.Point(208, 20)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(87, 27)
-        Me.Button2.TabIndex = 29
-        Me.Button2.Text = "Save settings"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btnSave.Location = New System.Drawing.Point(208, 20)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(87, 27)
+        Me.btnSave.TabIndex = 29
+        Me.btnSave.Text = "Save settings"
+        Me.btnSave.UseVisualStyleBackColor = True
         '
         'GroupBox2
         '
@@ -400,8 +400,8 @@ Partial Class frmAppConfig
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.Button2)
-        Me.GroupBox1.Controls.Add(Me.Button1)
+        Me.GroupBox1.Controls.Add(Me.btnSave)
+        Me.GroupBox1.Controls.Add(Me.btnCancel)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 351)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(574, 65)
@@ -443,7 +443,7 @@ Partial Class frmAppConfig
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents txtWrkFolder As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
@@ -462,7 +462,7 @@ Partial Class frmAppConfig
     Friend WithEvents yAxisNameTxt As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents chkboxDefAxisNames As System.Windows.Forms.CheckBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox

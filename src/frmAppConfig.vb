@@ -94,7 +94,7 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Checkbox changes were already saved by their handlers, so Cancel skips only the fields
         ' that saveSettings writes.
         Me.Dispose()
@@ -104,11 +104,11 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtWrkFolder.TextChanged
+    Private Sub txtWrkFolder_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtWrkFolder.TextChanged
 
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxDrawLinearGraph.CheckedChanged
+    Private Sub chkboxDrawLinearGraph_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxDrawLinearGraph.CheckedChanged
 
         My.Settings.chkboxDrawLinearGraph = chkboxDrawLinearGraph.Checked()
         My.Settings.Save()
@@ -137,7 +137,7 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxUseMyDocuments.CheckedChanged
+    Private Sub chkboxUseMyDocuments_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxUseMyDocuments.CheckedChanged
 
         My.Settings.chkboxUseMyDocuments = chkboxUseMyDocuments.Checked()
         My.Settings.WorkingDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -149,7 +149,7 @@ Public Class frmAppConfig
         Me.Close()
     End Sub
 
-    Private Sub graphYAxisUnits_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles yAxisLegend.SelectedIndexChanged
+    Private Sub yAxisLegend_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles yAxisLegend.SelectedIndexChanged
 
         Dim c As ComboBox = CType(sender, ComboBox)
 
@@ -161,11 +161,11 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub TextBox1_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xAxisNameTxt.TextChanged
+    Private Sub xAxisNameTxt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xAxisNameTxt.TextChanged
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
         saveSettings()
         formMain.OpenToolStripMenuItem.Enabled = True
@@ -219,7 +219,7 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub chkBoxDefAxisUnits_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxDefAxisNames.CheckedChanged
+    Private Sub chkboxDefAxisNames_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxDefAxisNames.CheckedChanged
 
         My.Settings.chkboxUseDefaultAxisNames = chkboxDefAxisNames.Checked()
         My.Settings.Save()
@@ -231,7 +231,7 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxConvertToDb.CheckedChanged
+    Private Sub chkboxConvertToDb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxConvertToDb.CheckedChanged
 
         If chkboxConvertToDb.Checked = True Then
             converTodb = True
@@ -248,7 +248,7 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxAxisAutoRange.CheckedChanged
+    Private Sub chkboxAxisAutoRange_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxAxisAutoRange.CheckedChanged
 
         If chkboxAxisAutoRange.Checked = True Then
             axisAutoRange = True
@@ -273,7 +273,7 @@ Public Class frmAppConfig
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inputDataFormat.SelectedIndexChanged
+    Private Sub inputDataFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inputDataFormat.SelectedIndexChanged
 
         Dim c As ComboBox = CType(sender, ComboBox)
 

@@ -33,7 +33,7 @@ Public Class JobTests
                 Assert.Equal(6D, My.Settings.numYaxisEnd)
                 Assert.True(My.Settings.chkboxAutoAxisRange)
 
-                config.Button2.PerformClick()
+                config.btnSave.PerformClick()
                 Assert.True(config.IsDisposed)
                 Assert.False(My.Settings.firstRun)
                 Assert.True(My.Forms.formMain.OpenToolStripMenuItem.Enabled)
@@ -62,7 +62,7 @@ Public Class JobTests
                 config.xAxisNameTxt.Text = "Hz"
                 config.yAxisLegend.Text = "Volts"
                 config.numYaxisStart.Value = -20
-                config.Button2.PerformClick()
+                config.btnSave.PerformClick()
                 Assert.True(config.IsDisposed)
                 ' A new instance reads the stored file, as the next start does.
                 Dim stored As New My.MySettings()

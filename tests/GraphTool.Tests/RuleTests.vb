@@ -173,12 +173,12 @@ Public Class RuleTests
                           End Sub)
                 Assert.Equal({"/tmp\", "/tmp\"}, {config.txtWrkFolder.Text, My.Settings.WorkingDirectory})
                 Assert.False(config.chkboxUseMyDocuments.Checked)
-                config.Button2.PerformClick()
+                config.btnSave.PerformClick()
                 Assert.Equal({"/tmp\", "False"}, {My.Settings.WorkingDirectory, CStr(My.Settings.chkboxUseMyDocuments)})
 
                 config = My.Forms.frmAppConfig
                 config.Show()
-                config.Button1.PerformClick()
+                config.btnCancel.PerformClick()
                 Assert.True(config.IsDisposed)
                 config = My.Forms.frmAppConfig
                 config.Show()
