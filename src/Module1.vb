@@ -59,7 +59,7 @@ Public Module Module1
     Public yAxisStart As Decimal
     Public yAxisEnd As Decimal
 
-    Public converTodb As Boolean
+    Public convertToDb As Boolean
     Public axisAutoRange As Boolean
 
     Public inputDataFormat As String

@@ -208,22 +208,20 @@ Public Class formMain
 
         ' The factor turns hundredths of an inch into printer pixels. At 600 dpi it is 6, so a
         ' 650-wide margin area (6.5 inches) becomes 3900 pixels.
-        Dim renderWidth As Single = e.Graphics.DpiX / 100.0F
-        Dim renderHeight As Single = e.Graphics.DpiY / 100.0F
+        Dim pixelScaleX As Single = e.Graphics.DpiX / 100.0F
+        Dim pixelScaleY As Single = e.Graphics.DpiY / 100.0F
 
         ' Calculate the bounds for chart rendering.
-        Dim renderBoundsWidth As Integer = CInt(CSng(e.MarginBounds.Width * renderWidth))
-        Dim renderBoundsHeight As Integer = CInt(CSng(e.MarginBounds.Height * renderHeight))
+        Dim renderBoundsWidth As Integer = CInt(CSng(e.MarginBounds.Width * pixelScaleX))
+        Dim renderBoundsHeight As Integer = CInt(CSng(e.MarginBounds.Height * pixelScaleY))
 
         ' Calculate the chart aspect ratio.
         Dim chartAspectRatio As Single = CSng(Me.Chart1.ClientSize.Width / Me.Chart1.ClientSize.Height)
         ' Calculate the page aspect ratio.
         Dim renderAreaAspect As Double = renderBoundsWidth / renderBoundsHeight
 
-        ' renderX holds the vertical offset and renderY the horizontal one. DrawImage therefore
-        ' takes renderY as x and renderX as y.
-        Dim renderWidthByHeight As Integer
-        Dim renderHeightByWidth As Integer
+        Dim chartRenderWidth As Integer
+        Dim chartRenderHeight As Integer
         Dim renderX, renderY As Integer
 
         ' If the chart aspect ratio is greater than page aspect ratio,
@@ -232,20 +230,20 @@ Public Class formMain
             ' The width fills the page and the height follows the ratio. A 1281x568 chart (ratio
             ' about 2.26) in a 3900x5400 area gets a height of about 1729 and sits about 1835
             ' pixels below the top margin.
-            renderWidthByHeight = renderBoundsWidth
-            renderHeightByWidth = CInt(CSng(renderWidthByHeight / chartAspectRatio))
-            renderX = e.MarginBounds.Top * renderHeight + CInt(renderBoundsHeight / 2 - renderHeightByWidth / 2)
-            renderY = e.MarginBounds.Left * renderWidth
+            chartRenderWidth = renderBoundsWidth
+            chartRenderHeight = CInt(CSng(chartRenderWidth / chartAspectRatio))
+            renderY = e.MarginBounds.Top * pixelScaleY + CInt(renderBoundsHeight / 2 - chartRenderHeight / 2)
+            renderX = e.MarginBounds.Left * pixelScaleX
         Else
             ' If the chart aspect ratio is less than page aspect ratio,
             ' the actual render area width is determined by the render area height.
-            renderHeightByWidth = renderBoundsHeight
+            chartRenderHeight = renderBoundsHeight
             ' The height fills the page and the width follows the ratio. The chart is centred
             ' horizontally within the margins.
-            renderWidthByHeight = CInt(CSng(renderHeightByWidth) * chartAspectRatio)
+            chartRenderWidth = CInt(CSng(chartRenderHeight) * chartAspectRatio)
 
-            renderX = e.MarginBounds.Top * renderHeight
-            renderY = e.MarginBounds.Left * renderWidth + CInt(renderBoundsWidth / 2 - renderWidthByHeight / 2)
+            renderY = e.MarginBounds.Top * pixelScaleY
+            renderX = e.MarginBounds.Left * pixelScaleX + CInt(renderBoundsWidth / 2 - chartRenderWidth / 2)
         End If
 
         Dim chartImage As MemoryStream = Nothing
@@ -259,7 +257,7 @@ Public Class formMain
             chartImage = New MemoryStream(chartMetafile.GetBuffer())
             Using metafile As New Metafile(chartImage)
                 e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
-                e.Graphics.DrawImage(metafile, renderY, renderX, renderWidthByHeight, renderHeightByWidth)
+                e.Graphics.DrawImage(metafile, renderX, renderY, chartRenderWidth, chartRenderHeight)
             End Using
         End Using
     End Sub

@@ -234,11 +234,11 @@ Public Class frmAppConfig
     Private Sub chkboxConvertToDb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkboxConvertToDb.CheckedChanged
 
         If chkboxConvertToDb.Checked = True Then
-            converTodb = True
+            convertToDb = True
             My.Settings.chkboxConvertToDb = True
 
         ElseIf chkboxConvertToDb.Checked = False Then
-            converTodb = False
+            convertToDb = False
             My.Settings.chkboxConvertToDb = False
 
         End If
