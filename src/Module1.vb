@@ -253,10 +253,10 @@ Public Module Module1
                     yAxisStart = My.Settings.numYaxisStart
                     xAxisEnd = My.Settings.numXaxisEnd
                     yAxisEnd = My.Settings.numYaxisEnd
-                    formMain.Chart1.ChartAreas(0).AxisX.Maximum = CDbl(xAxisEnd)
-                    formMain.Chart1.ChartAreas(0).AxisX.Minimum = CDbl(xAxisStart)
-                    formMain.Chart1.ChartAreas(0).AxisY.Maximum = CDbl(yAxisEnd)
-                    formMain.Chart1.ChartAreas(0).AxisY.Minimum = CDbl(yAxisStart)
+                    formMain.Chart1.ChartAreas(0).AxisX.Maximum = xAxisEnd
+                    formMain.Chart1.ChartAreas(0).AxisX.Minimum = xAxisStart
+                    formMain.Chart1.ChartAreas(0).AxisY.Maximum = yAxisEnd
+                    formMain.Chart1.ChartAreas(0).AxisY.Minimum = yAxisStart
                 ' maxAxisEnable is always True, so this branch is the automatic-range case.
                 Case maxAxisEnable
                     formMain.Chart1.ChartAreas(0).AxisX.Maximum = Double.NaN
@@ -331,14 +331,12 @@ Public Module Module1
             End If
 
 
-            Dim yl As Integer = yAxisName.Length
-
-            ' Orientation 1 is horizontal and 3 is rotated 270 degrees, so "dB" stays horizontal
-            ' while "Vrms" is turned.
-            If yl <= 3 Then
-                yAxisOrientation = 1
+            ' A name of up to three characters, such as "dB", stays horizontal; a longer one,
+            ' such as "Vrms", is rotated 270 degrees.
+            If yAxisName.Length <= 3 Then
+                yAxisOrientation = TextOrientation.Horizontal
             Else
-                yAxisOrientation = 3
+                yAxisOrientation = TextOrientation.Rotated270
             End If
 
             ' Apply font and display filename at top of chart  

@@ -212,8 +212,8 @@ Public Class formMain
         Dim pixelScaleY As Single = e.Graphics.DpiY / 100.0F
 
         ' Calculate the bounds for chart rendering.
-        Dim renderBoundsWidth As Integer = CInt(CSng(e.MarginBounds.Width * pixelScaleX))
-        Dim renderBoundsHeight As Integer = CInt(CSng(e.MarginBounds.Height * pixelScaleY))
+        Dim renderBoundsWidth As Integer = CInt(e.MarginBounds.Width * pixelScaleX)
+        Dim renderBoundsHeight As Integer = CInt(e.MarginBounds.Height * pixelScaleY)
 
         ' Calculate the chart aspect ratio.
         Dim chartAspectRatio As Single = CSng(Me.Chart1.ClientSize.Width / Me.Chart1.ClientSize.Height)
@@ -231,7 +231,7 @@ Public Class formMain
             ' about 2.26) in a 3900x5400 area gets a height of about 1729 and sits about 1835
             ' pixels below the top margin.
             chartRenderWidth = renderBoundsWidth
-            chartRenderHeight = CInt(CSng(chartRenderWidth / chartAspectRatio))
+            chartRenderHeight = CInt(chartRenderWidth / chartAspectRatio)
             renderY = e.MarginBounds.Top * pixelScaleY + CInt(renderBoundsHeight / 2 - chartRenderHeight / 2)
             renderX = e.MarginBounds.Left * pixelScaleX
         Else
@@ -240,7 +240,7 @@ Public Class formMain
             chartRenderHeight = renderBoundsHeight
             ' The height fills the page and the width follows the ratio. The chart is centred
             ' horizontally within the margins.
-            chartRenderWidth = CInt(CSng(chartRenderHeight) * chartAspectRatio)
+            chartRenderWidth = CInt(chartRenderHeight * chartAspectRatio)
 
             renderY = e.MarginBounds.Top * pixelScaleY
             renderX = e.MarginBounds.Left * pixelScaleX + CInt(renderBoundsWidth / 2 - chartRenderWidth / 2)

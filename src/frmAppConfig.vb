@@ -43,10 +43,10 @@ Public Class frmAppConfig
             My.Settings.inputDataFormat = "dB"
             My.Settings.user_xAxisName = "Axis_User_X"
             My.Settings.user_yAxisName = "Axis_User_Y"
-            My.Settings.numXaxisStart = CDec("20")
-            My.Settings.numXaxisEnd = CDec("1000000")
-            My.Settings.numYaxisStart = CDec("-6")
-            My.Settings.numYaxisEnd = CDec("6")
+            My.Settings.numXaxisStart = 20D
+            My.Settings.numXaxisEnd = 1000000D
+            My.Settings.numYaxisStart = -6D
+            My.Settings.numYaxisEnd = 6D
 
             xAxisNameTxt.Text = My.Settings.user_xAxisName
             yAxisNameTxt.Text = My.Settings.user_yAxisName
@@ -151,11 +151,8 @@ Public Class frmAppConfig
 
     Private Sub yAxisLegend_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles yAxisLegend.SelectedIndexChanged
 
-        Dim c As ComboBox = CType(sender, ComboBox)
-
         If yAxisLegend.SelectedItem IsNot Nothing Then
-            Dim VarText As String = CStr(yAxisLegend.SelectedItem)
-            yAxisLegend.Text = VarText
+            yAxisLegend.Text = CStr(yAxisLegend.SelectedItem)
 
         End If
 
@@ -275,11 +272,8 @@ Public Class frmAppConfig
 
     Private Sub inputDataFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inputDataFormat.SelectedIndexChanged
 
-        Dim c As ComboBox = CType(sender, ComboBox)
-
         If inputDataFormat.SelectedItem IsNot Nothing Then
-            Dim VarText As String = CStr(inputDataFormat.SelectedItem)
-            inputDataFormat.Text = VarText
+            inputDataFormat.Text = CStr(inputDataFormat.SelectedItem)
 
         End If
 
