@@ -10,7 +10,7 @@ Public Module Module1
     ''' assignments to strFileName.
     ''' </summary>
     Public sFile As String = strFileName
-    Public arrName As New List(Of String)
+    Public arrFrequency As New List(Of String)
     Public arrValue As New List(Of String)
     Public myDocsDir As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
     Public freq As Decimal
@@ -94,7 +94,7 @@ Public Module Module1
                             Continue For
                         End If
                         ' These lists grow on every call; nothing in this routine clears them.
-                        arrName.Add(sData(0).Trim)
+                        arrFrequency.Add(sData(0).Trim)
                         arrValue.Add(sData(1).Trim)
 
                         'Array data stored in var freq and col2 will be stored in the chart and datagridview. 
@@ -170,8 +170,8 @@ Public Module Module1
 
             axisAutoRange = My.Settings.chkboxAutoAxisRange
 
-            Dim tFont As New Font("Tahoma", 10, FontStyle.Regular)
-            Dim fFont As New Font("Tahoma", 9, FontStyle.Regular)
+            Dim titleFont As New Font("Tahoma", 10, FontStyle.Regular)
+            Dim axisFont As New Font("Tahoma", 9, FontStyle.Regular)
 
             ' Chart errors are suppressed rather than thrown, for example a zero or negative
             ' frequency on the logarithmic X axis.
@@ -342,13 +342,13 @@ Public Module Module1
             ' Apply font and display filename at top of chart  
             formMain.Chart1.Titles.Add(strFileName)
 
-            formMain.Chart1.Titles(0).Font = tFont
+            formMain.Chart1.Titles(0).Font = titleFont
             formMain.Chart1.Titles(0).ForeColor = myAxisLabelStyleForeColor
 
-            formMain.Chart1.ChartAreas(0).AxisX.LabelStyle.Font = fFont
-            formMain.Chart1.ChartAreas(0).AxisY.LabelStyle.Font = fFont
-            formMain.Chart1.ChartAreas(0).AxisX.TitleFont = fFont
-            formMain.Chart1.ChartAreas(0).AxisY.TitleFont = fFont
+            formMain.Chart1.ChartAreas(0).AxisX.LabelStyle.Font = axisFont
+            formMain.Chart1.ChartAreas(0).AxisY.LabelStyle.Font = axisFont
+            formMain.Chart1.ChartAreas(0).AxisX.TitleFont = axisFont
+            formMain.Chart1.ChartAreas(0).AxisY.TitleFont = axisFont
 
             formMain.Chart1.ChartAreas(0).AxisY.TextOrientation = yAxisOrientation
 
@@ -365,7 +365,7 @@ Public Module Module1
 
             formMain.Chart1.Legends(0).BackColor = myLegendBackColor
             formMain.Chart1.Legends(0).ForeColor = myLegendForeColor
-            formMain.Chart1.Legends(0).Font = tFont
+            formMain.Chart1.Legends(0).Font = titleFont
 
             formMain.Chart1.Series(0).ChartType = DataVisualization.Charting.SeriesChartType.Spline
             formMain.Chart1.Series(graphName).Color = myseriesColor
