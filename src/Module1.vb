@@ -317,17 +317,16 @@ Public Module Module1
             If Module1.usedefaultAxisNames = False Then
                 yAxisName = My.Settings.user_yAxisName
                 xAxisName = My.Settings.user_xAxisName
-            End If
 
+                ' These checks read the fields filled by getSettings, not My.Settings, so
+                ' getSettings must run first.
+                If String.IsNullOrEmpty(user_xAxisName) Then
+                    xAxisName = "User xAxis name not set"
+                End If
 
-            ' These checks read the fields filled by getSettings, not My.Settings, so getSettings
-            ' must run first. The placeholders apply only when user names are in use.
-            If Module1.usedefaultAxisNames = False AndAlso String.IsNullOrEmpty(user_xAxisName) Then
-                xAxisName = "User xAxis name not set"
-            End If
-
-            If Module1.usedefaultAxisNames = False AndAlso String.IsNullOrEmpty(user_yAxisName) Then
-                yAxisName = "User yAxis name not set"
+                If String.IsNullOrEmpty(user_yAxisName) Then
+                    yAxisName = "User yAxis name not set"
+                End If
             End If
 
 
